@@ -27,7 +27,7 @@ Public MustInherit Class FormDriver
         IO.Directory.Delete(m_strDir, True)
     End Sub
 
-    ' Each answer takes the next modal form that appears.
+    ' Each answer takes the next modal form that appears; message boxes are read and closed.
     Protected Sub Answer(ByVal ParamArray answers() As Action(Of Form))
         For Each actAnswer As Action(Of Form) In answers
             m_queAnswers.Enqueue(actAnswer)
@@ -36,9 +36,15 @@ Public MustInherit Class FormDriver
 
     Private Sub OnIdle(ByVal sender As Object, ByVal e As EventArgs)
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If m_queAnswers.Count > 0 AndAlso frm.Visible AndAlso frm.Modal AndAlso Not m_lstAnswered.Contains(frm) Then
-                m_lstAnswered.Add(frm)
-                m_queAnswers.Dequeue()(frm)
+            If frm.Visible AndAlso frm.Modal AndAlso Not m_lstAnswered.Contains(frm) Then
+                If frm.GetType().Name = "MessageBoxForm" Then
+                    m_lstAnswered.Add(frm)
+                    m_lstMessages.Add(Field(frm, "msgbox_text"))
+                    frm.Close()
+                ElseIf m_queAnswers.Count > 0 Then
+                    m_lstAnswered.Add(frm)
+                    m_queAnswers.Dequeue()(frm)
+                End If
             End If
         Next
     End Sub
@@ -52,17 +58,9 @@ Public MustInherit Class FormDriver
                End Sub
     End Function
 
-    ' Reads a message box's text into m_lstMessages and closes it.
-    Protected Function ReadMessage() As Action(Of Form)
-        Return Sub(frm As Form)
-                   m_lstMessages.Add(Field(frm, "msgbox_text"))
-                   frm.Close()
-               End Sub
-    End Function
-
     ' Opens the device as setVideoConfFile does when the user picks strPath.
     Protected Sub Open(ByVal strPath As String)
-        Answer(SelectFile(strPath), ReadMessage())
+        Answer(SelectFile(strPath))
         CallPrivate("setVideoConfFile")
     End Sub
 
