@@ -12,7 +12,7 @@ Public MustInherit Class FormDriver
     Protected ReadOnly m_frm As New frmMain
     Protected ReadOnly m_strDir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
     Protected Shared ReadOnly SampleConf As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.conf")
-    Protected m_lstMessages As New List(Of String)
+    Protected ReadOnly m_lstMessages As New List(Of String)
     Private ReadOnly m_queAnswers As New Queue(Of Action(Of Form))
     Private ReadOnly m_lstAnswered As New List(Of Form)
 
