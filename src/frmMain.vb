@@ -195,10 +195,9 @@ Public Class frmMain
         SaveFileDialog1.InitialDirectory = Application.StartupPath
         SaveFileDialog1.Filter = "bitmap file(*.bmp)|*.bmp"
         SaveFileDialog1.DefaultExt = "*.bmp"
-        SaveFileDialog1.ShowDialog()
 
-        ' An empty name means no file was picked.
-        If SaveFileDialog1.FileName.Length > 0 Then
+        ' Cancel in the dialog, or an empty name, saves nothing.
+        If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso SaveFileDialog1.FileName.Length > 0 Then
             Try
                 ' Each slot is saved under the chosen name with _0 to _3 inserted. For example,
                 ' "shot.bmp" becomes "shot_0.bmp" through "shot_3.bmp".

@@ -29,6 +29,8 @@ Public MustInherit Class FormDriver
 
     ' Each answer takes the next modal form that appears; message boxes are read and closed.
     Protected Sub Answer(ByVal ParamArray answers() As Action(Of Form))
+        ' Earlier dialogs are over; the save dialog shows its same form again.
+        m_lstAnswered.Clear()
         For Each actAnswer As Action(Of Form) In answers
             m_queAnswers.Enqueue(actAnswer)
         Next

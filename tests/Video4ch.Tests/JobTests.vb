@@ -200,10 +200,14 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub SaveWithoutANameWritesNothing()
+    Public Sub CancelAfterASaveWritesNothing()
         Open(SampleConf)
+        SaveAs(IO.Path.Combine(m_strDir, "shot.bmp"))
+        Dim lstSaved As List(Of Byte()) = IO.Directory.GetFiles(m_strDir).OrderBy(Function(str) str).Select(AddressOf IO.File.ReadAllBytes).ToList()
+        CallPrivate("btnGrab_Click")
         SaveAs(Nothing)
-        Assert.Empty(IO.Directory.GetFiles(m_strDir))
+        Assert.Equal(4, lstSaved.Count)
+        Assert.Equal(lstSaved, IO.Directory.GetFiles(m_strDir).OrderBy(Function(str) str).Select(AddressOf IO.File.ReadAllBytes))
         Assert.Empty(m_lstMessages)
     End Sub
 
