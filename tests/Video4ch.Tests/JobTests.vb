@@ -203,11 +203,12 @@ Public Class JobTests
     Public Sub CancelAfterASaveWritesNothing()
         Open(SampleConf)
         SaveAs(IO.Path.Combine(m_strDir, "shot.bmp"))
-        Dim lstSaved As List(Of Byte()) = IO.Directory.GetFiles(m_strDir).OrderBy(Function(str) str).Select(AddressOf IO.File.ReadAllBytes).ToList()
+        Assert.Equal(4, IO.Directory.GetFiles(m_strDir).Length)
+        ' Removed so that Mono's dialog makes no thumbnails of them: Cancel during that deadlocks.
+        Array.ForEach(IO.Directory.GetFiles(m_strDir), AddressOf IO.File.Delete)
         CallPrivate("btnGrab_Click")
         SaveAs(Nothing)
-        Assert.Equal(4, lstSaved.Count)
-        Assert.Equal(lstSaved, IO.Directory.GetFiles(m_strDir).OrderBy(Function(str) str).Select(AddressOf IO.File.ReadAllBytes))
+        Assert.Empty(IO.Directory.GetFiles(m_strDir))
         Assert.Empty(m_lstMessages)
     End Sub
 
