@@ -287,7 +287,7 @@ Public Class frmMain
             End If
 
             ' All flags and controls are turned off before OpenDevice. If opening or the first
-            ' grab fails, the Catch leaves everything disabled and m_blnVideoOpened False.
+            ' grab fails, the Catch leaves everything disabled.
             m_blnVideoOpened = False
             btnGrab.Enabled = False
             btnFreerun.Enabled = False
@@ -305,6 +305,11 @@ Public Class frmMain
 
             AxFvxVideo1.VideoConfFile = m_strVideoConfFilePath
             AxFvxVideo1.OpenDevice()
+            ' The flag is set as soon as the device is open, so a failure below still closes it on
+            ' exit or before the next open. It is also set before the combos are filled: assigning
+            ' SelectedIndex = 0 below raises SelectedIndexChanged, which then sends channel 0 and
+            ' trigger mode 0 to the device.
+            m_blnVideoOpened = True
             System.Threading.Thread.Sleep(350)
             'ライブカメラモードチェック
             AxFvxImage1.ImageNum = 4
@@ -322,11 +327,6 @@ Public Class frmMain
 
             ' The first grab fills all four slots before anything is drawn.
             AxFvxVideo1.GrabSync(AxFvxImage1.GetOcx)
-
-            ' The flag is set before the combos are filled. Assigning SelectedIndex = 0 below
-            ' raises SelectedIndexChanged, which then sends channel 0 and trigger mode 0 to the
-            ' device.
-            m_blnVideoOpened = True
 
             btnGrab.Enabled = True
             btnFreerun.Enabled = True

@@ -56,6 +56,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub FailureAfterOpeningStillClosesTheDeviceOnExit()
+        ' A zero width fails the setup after OpenDevice has succeeded.
+        Dim strConf As String = IO.Path.Combine(m_strDir, "zero.conf")
+        IO.File.WriteAllText(strConf, "Width=0" & vbLf)
+        Open(strConf)
+        Assert.Equal({"不明なエラー"}, m_lstMessages)
+        Assert.False(m_frm.btnGrab.Enabled)
+
+        CallPrivate("frmMain_FormClosing", m_frm, New FormClosingEventArgs(CloseReason.UserClosing, False))
+        Assert.False(Field(m_frm.AxFvxVideo1, "m_blnOpened"))
+    End Sub
+
+    <Fact>
     Public Sub ReselectingDuringFreerunStopsItAndOpensTheNewFile()
         Dim strConf As String = IO.Path.Combine(m_strDir, "small.conf")
         IO.File.WriteAllText(strConf, "Width=320" & vbLf & "Height=240" & vbLf)
