@@ -181,9 +181,10 @@ Public Class frmMain
             AxFvxDisplayEx3.Magnification = dHeight
             AxFvxDisplayEx4.Magnification = dHeight
         End If
-        ' Both step buttons are re-enabled, since the new zoom may lie anywhere.
+        ' Plus is re-enabled, since the new zoom may lie anywhere. Minus follows the rule of
+        ' btnDispMinus_Click, so a fit of 0.5 or below cannot be stepped down to zero or less.
         btnDispPlus.Enabled = True
-        btnDispMinus.Enabled = True
+        btnDispMinus.Enabled = AxFvxDisplayEx1.Magnification > 0.5
     End Sub
 
     '============================================================

@@ -167,6 +167,8 @@ Public Class JobTests
         m_frm.AxFvxDisplayEx1.Size = New Size(intWidth, intHeight)
         CallPrivate("btnDispFull_Click")
         Assert.All(Displays(), Sub(dsp) Assert.Equal(dblZoom, dsp.Magnification))
+        ' Below 0.5 one more step down would give zero or less.
+        Assert.False(m_frm.btnDispMinus.Enabled)
     End Sub
 
     <Fact>
