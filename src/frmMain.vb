@@ -79,9 +79,8 @@ Public Class frmMain
         AxFvxDisplayEx2.Location = p
 
         p.X = AxFvxDisplayEx1.Location.X
-        ' Row 2 starts at display 1's height plus 20, counted from the form's top rather than from
-        ' display 1's Top.
-        p.Y = AxFvxDisplayEx1.Size.Height + 20
+        ' Row 2 starts 20 px below display 1.
+        p.Y = AxFvxDisplayEx1.Location.Y + AxFvxDisplayEx1.Size.Height + 20
         AxFvxDisplayEx3.Location = p
 
         p.X = AxFvxDisplayEx2.Location.X

@@ -228,8 +228,8 @@ Public Class JobTests
         m_frm.Size = New Size(900, 700)
         Assert.Equal(New Size(276, 319), m_frm.AxFvxDisplayEx4.Size)
         Assert.Equal(New Point(614, 12), m_frm.AxFvxDisplayEx2.Location)
-        Assert.Equal(New Point(323, 339), m_frm.AxFvxDisplayEx3.Location)
-        Assert.Equal(New Point(614, 339), m_frm.AxFvxDisplayEx4.Location)
+        Assert.Equal(New Point(323, 351), m_frm.AxFvxDisplayEx3.Location)
+        Assert.Equal(New Point(614, 351), m_frm.AxFvxDisplayEx4.Location)
     End Sub
 
     <Fact>
