@@ -190,7 +190,7 @@ Public Class frmMain
     'ファイル保存
     '============================================================
     Private Sub btnSaveImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveImage.Click
-        Dim strErr As Integer
+        Dim intErr As Integer
         'フォルダ選択
         SaveFileDialog1.InitialDirectory = Application.StartupPath
         SaveFileDialog1.Filter = "bitmap file(*.bmp)|*.bmp"
@@ -223,8 +223,8 @@ Public Class frmMain
 
             Catch
                 ' A failure stops the remaining saves. Files already written stay on disk.
-                AxFvxFileAccess1.GetErrReport(strErr)
-                MsgBox("保存に失敗しました。(ErrCode=" & strErr.ToString & ")", MsgBoxStyle.Exclamation, "保存失敗")
+                AxFvxFileAccess1.GetErrReport(intErr)
+                MsgBox("保存に失敗しました。(ErrCode=" & intErr.ToString & ")", MsgBoxStyle.Exclamation, "保存失敗")
             End Try
 
         End If
