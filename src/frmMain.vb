@@ -267,7 +267,7 @@ Public Class frmMain
 
         Try
             Dim intGrabMode As Integer
-            Dim intErr, intChannelNum As Integer
+            Dim intChannelNum As Integer
             Dim intVideoOffset As Integer
             Dim intExposure As Integer
             Dim intBinaryLev As Integer
