@@ -16,7 +16,7 @@ Public Class frmMain
     ''' True while Timer1 drives repeated grabs. btnFreerun's caption and btnGrab's enabled state
     ''' follow it.
     ''' </summary>
-    Dim m_bInsFreerun As Boolean       '一定時間取込フラグ
+    Dim m_bInFreerun As Boolean       '一定時間取込フラグ
 
     Private Sub frmMain_FormClosing( _
     ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) _
@@ -237,14 +237,14 @@ Public Class frmMain
     Private Sub btnResetVideoConfFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetVideoConfFile.Click
         ' Freerun is ended first so no tick grabs while the device is closed and reopened. The
         ' controls are reset the same way btnFreerun does.
-        If m_bInsFreerun = True Then
+        If m_bInFreerun = True Then
             'タイマー停止
             Timer1.Stop()
             Timer1.Enabled = False
             btnGrab.Enabled = True
             btnFreerun.Text = "Freerun"
 
-            m_bInsFreerun = False
+            m_bInFreerun = False
         End If
 
         Call setVideoConfFile()
@@ -678,7 +678,7 @@ Public Class frmMain
     '============================================================
     Private Sub btnFreerun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFreerun.Click
         ' This toggles freerun. The flag flips after either branch.
-        If m_bInsFreerun = True Then
+        If m_bInFreerun = True Then
             'タイマー停止
             Timer1.Enabled = False
             btnGrab.Enabled = True
@@ -693,7 +693,7 @@ Public Class frmMain
             btnFreerun.Text = "Stop"
 
         End If
-        m_bInsFreerun = Not m_bInsFreerun
+        m_bInFreerun = Not m_bInFreerun
 
         Application.DoEvents()
     End Sub
@@ -730,7 +730,7 @@ Public Class frmMain
             Timer1.Enabled = False
             btnGrab.Enabled = True
             btnFreerun.Text = "Freerun"
-            m_bInsFreerun = False
+            m_bInFreerun = False
 
         Finally
 

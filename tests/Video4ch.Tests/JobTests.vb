@@ -73,7 +73,7 @@ Public Class JobTests
         Assert.False(m_frm.Timer1.Enabled)
         Assert.True(m_frm.btnGrab.Enabled)
         Assert.Equal("Freerun", m_frm.btnFreerun.Text)
-        Assert.False(Field(m_frm, "m_bInsFreerun"))
+        Assert.False(Field(m_frm, "m_bInFreerun"))
     End Sub
 
     <Fact>
