@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1 to 3: the licence, opening the device from the chosen configuration file, re-selecting it.
+''' Start: the licence, opening the device from the chosen configuration file, re-selecting it.
 ''' </summary>
 Public Class StartTests
     Inherits FormDriver

@@ -1,8 +1,8 @@
 ''' <summary>
-''' Jobs 4 to 17 of frmMain, each through its own handler on an opened device, then the rules
-''' and error paths they rest on.
+''' The handlers of frmMain, each on an opened device, then the rules and error paths they
+''' rest on.
 ''' </summary>
-Public Class JobTests
+Public Class OpenedDeviceTests
     Inherits FormDriver
 
     Private ReadOnly Property Video(ByVal strField As String) As Object
